@@ -25,6 +25,7 @@ Public Class Form1
             End If
         Next
 
+        mytime = DateTimePicker1.Value
         ' Setting SelectedIndex raises SelectedIndexChanged, which sets satname and runs
         ' TimeChange.
         If ListBox1.Items.Count > 10 Then

@@ -3,7 +3,7 @@
 ' no perturbations), a spherical Earth, one observer site, and low-precision sun and moon.
 Public Interface ISatellites
     ReadOnly Property VersionString As String
-    Property KeplerPath As String
+    WriteOnly Property KeplerPath As String
     ReadOnly Property SatNames As String
     ReadOnly Property SatCount As Integer
     Function DateTimeToJT(oaDate As Double) As Double
@@ -19,7 +19,6 @@ Public Class Satellites
     Const EarthRadius As Double = 6378.135, Mu As Double = 398600.4418, EarthRotation As Double = 0.00007292115
     Const Deg As Double = PI / 180
 
-    Private path As String
     Private ReadOnly names As New List(Of String)
     Private ReadOnly elements As New Dictionary(Of String, String())
     Private position(2), velocity(2) As Double
@@ -30,12 +29,8 @@ Public Class Satellites
         End Get
     End Property
 
-    Public Property KeplerPath As String Implements ISatellites.KeplerPath
-        Get
-            Return path
-        End Get
+    Public WriteOnly Property KeplerPath As String Implements ISatellites.KeplerPath
         Set(value As String)
-            path = value
             names.Clear()
             elements.Clear()
             Dim files() As String = Directory.GetFiles(value)
